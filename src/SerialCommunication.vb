@@ -561,26 +561,26 @@ Module SerialCommunication
 
     Sub zeitschleife_05s()
         Dim pre_ticks, x As Double
-        pre_ticks = Timer()
+        pre_ticks = DateAndTime.Timer
         ' Busy wait on Timer (seconds since midnight). It blocks the calling thread for the whole
         ' time.
-        While Timer() < pre_ticks + 0.5
+        While DateAndTime.Timer < pre_ticks + 0.5
 
         End While
     End Sub
 
     Sub zeitschleife_2s()
         Dim pre_ticks, x As Double
-        pre_ticks = Timer()
-        While Timer() < pre_ticks + 2
+        pre_ticks = DateAndTime.Timer
+        While DateAndTime.Timer < pre_ticks + 2
 
         End While
     End Sub
 
     Sub zeitschleife_5s()
         Dim pre_ticks, x As Double
-        pre_ticks = Timer()
-        While Timer() < pre_ticks + 5
+        pre_ticks = DateAndTime.Timer
+        While DateAndTime.Timer < pre_ticks + 5
 
         End While
     End Sub
