@@ -639,14 +639,14 @@ Public Class database
                 dgv(0, ctr).Style.BackColor = Color.Red
                 Msg_3 = MessageBox.Show(database_error_labels(selected_language, 2))
 
-                Exit For
+                Exit Sub
             End If
 
             If dgv(0, ctr).Value = "" Then
                 correct_3 = False
                 dgv(0, ctr).Style.BackColor = Color.Red
                 Msg_3 = MessageBox.Show(database_error_labels(selected_language, 2))
-                Exit For
+                Exit Sub
             End If
             dgv(0, ctr).Style.BackColor = col_backup
 
@@ -730,7 +730,7 @@ Public Class database
 
         If correct_3 = True And correct_2 = True And correct = True Then
             'Uebertragen der Werte in die Grundlegenden Felder
-            For ctr = 0 To toRow - 1
+            For ctr = 0 To toRow
                 'Kopierfunktion
                 Start.steckplatz(ctr) = dgv(0, ctr).Value
                 Start.article(ctr) = dgv(1, ctr).Value
@@ -739,6 +739,7 @@ Public Class database
                 End If
                 Start.comment(ctr) = dgv(6, ctr).Value
             Next
+            Start.Rows = toRow + 1
 
             'Speicher den Namen im Array
             If db_name_T.Text.Length = 0 Then
