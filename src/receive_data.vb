@@ -79,8 +79,9 @@ Public Class receive_data
 
         ' A file length of zero means there is nothing to fetch, so no data block is requested.
         If (Val(SerialCommunication.datlaenge) = 0) Then
-            MessageBox.Show(languages.database_error_labels(languages.selected_language, 13))
+            MessageBox.Show(languages.communication_texts(languages.selected_language, 13))
             SerialCommunication.datname = ""
+            SerialCommunication.port_close()
             Exit Sub
         End If
 
