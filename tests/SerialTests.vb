@@ -24,6 +24,8 @@ Public Class SerialTests
         For Each p In {reader, socat}
             If p IsNot Nothing AndAlso Not p.HasExited Then p.Kill()
         Next
+        File.Delete("/dev/ttyUSB0")
+        File.Delete("/tmp/elretra_reader")
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
