@@ -32,9 +32,10 @@ Public Class SerialTests
         Forms.Start = Nothing
     End Sub
 
-    ''' <summary>Starts the stand-in reader in its mode ("send" or "receive") on FILE.</summary>
+    ''' <summary>Starts the stand-in reader in its mode ("send" or "receive") on FILE and waits until its port is open.</summary>
     Private Sub StartReader(mode As String, file As String)
-        reader = Process.Start(New ProcessStartInfo("mono", $"""{Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "reader.exe")}"" {mode} ""{file}""") With {.UseShellExecute = False})
+        reader = Process.Start(New ProcessStartInfo("mono", $"""{Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "reader.exe")}"" {mode} ""{file}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        reader.StandardOutput.ReadLine()
     End Sub
 
     ''' <summary>Einstellungen > COM Port auswählen: the linked port chosen and confirmed.</summary>

@@ -19,6 +19,7 @@ Module Reader
         port = New SerialPort(If(args.Length > 2, args(2), "/tmp/elretra_reader"), 4800, Parity.None, 8, StopBits.One)
         port.ReadTimeout = 60000
         port.Open()
+        Console.WriteLine($"reader: {args(0)} {args(1)} on {port.PortName}")
         Try
             If args(0) = "send" Then Send(args(1)) Else Receive(args(1))
         Catch ex As TimeoutException
