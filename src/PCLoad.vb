@@ -8,7 +8,7 @@ Module PCLoad
     Public Sub load_from_PC()
         Dim i As Integer
         Dim openFileDialog1 As New OpenFileDialog
-        Dim monstream As FileStream 'lecture/écriture
+        Dim monstream As FileStream 'lecture
         Dim position As Integer
 
         Call load_language()
@@ -18,7 +18,7 @@ Module PCLoad
         openFileDialog1.Title = load_from_pc_labels(selected_language, 0)
         openFileDialog1.Filter = load_from_pc_labels(selected_language, 1)
         If openFileDialog1.ShowDialog() = DialogResult.OK Then
-            monstream = New FileStream(openFileDialog1.FileName, FileMode.Open)
+            monstream = New FileStream(openFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             datname = openFileDialog1.FileName
             position = datname.LastIndexOf("\")
             pc_datname = datname.Substring(position + 1)

@@ -254,16 +254,18 @@ Module SerialCommunication
     End Sub
 
     Sub read_ymodem_empty_block()
-        Dim ind, cnt, value As Integer
+        Dim ind, cnt, value, polls As Integer
         cnt = 0
-        ' Discards incoming bytes until at least 132 have been counted, polling every 0.5 s.
-        Do While cnt < 132
+        ' Discards incoming bytes until at least 132 have been counted, polling every 0.5 s for
+        ' at most 5 s.
+        Do While cnt < 132 And polls < 10
             byte_da = Start.SerialPort.BytesToRead
             cnt = cnt + byte_da
             For ind = 0 To byte_da - 1
                 value = Start.SerialPort.ReadByte
             Next
             zeitschleife_05s()
+            polls = polls + 1
         Loop
     End Sub
 
@@ -536,10 +538,10 @@ Module SerialCommunication
         Dim byte_arr(1), hilfe(1) As Byte
         Dim high, low As Integer
         send_SOH()
-        ' Block numbers start at 1. The second byte, 254 - index, is 255 minus the block number.
-        byte_arr(0) = Val(1 + index)
+        ' Block numbers start at 1 and wrap at 256. The second byte is 255 minus the block number.
+        byte_arr(0) = Val((1 + index) Mod 256)
         send_byte(byte_arr)
-        byte_arr(0) = Val(254 - index)
+        byte_arr(0) = Val(255 - (1 + index) Mod 256)
         send_byte(byte_arr)
         For cnt = 0 To 127
 
@@ -562,9 +564,9 @@ Module SerialCommunication
     Sub zeitschleife_05s()
         Dim pre_ticks, x As Double
         pre_ticks = DateAndTime.Timer
-        ' Busy wait on Timer (seconds since midnight). It blocks the calling thread for the whole
-        ' time.
-        While DateAndTime.Timer < pre_ticks + 0.5
+        ' Busy wait on Timer (seconds since midnight, so the difference is taken modulo a day). It
+        ' blocks the calling thread for the whole time.
+        While (DateAndTime.Timer - pre_ticks + 86400) Mod 86400 < 0.5
 
         End While
     End Sub
@@ -572,7 +574,7 @@ Module SerialCommunication
     Sub zeitschleife_2s()
         Dim pre_ticks, x As Double
         pre_ticks = DateAndTime.Timer
-        While DateAndTime.Timer < pre_ticks + 2
+        While (DateAndTime.Timer - pre_ticks + 86400) Mod 86400 < 2
 
         End While
     End Sub
@@ -580,7 +582,7 @@ Module SerialCommunication
     Sub zeitschleife_5s()
         Dim pre_ticks, x As Double
         pre_ticks = DateAndTime.Timer
-        While DateAndTime.Timer < pre_ticks + 5
+        While (DateAndTime.Timer - pre_ticks + 86400) Mod 86400 < 5
 
         End While
     End Sub

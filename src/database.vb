@@ -618,7 +618,9 @@ Public Class database
 
 
         'Datenbank wird vollstaendig ueberprueft
-        If dgv(0, dgv.RowCount - 1).Value Is DBNull.Value Or dgv(0, dgv.RowCount - 1).Value = "" Then
+        If dgv.RowCount = 0 Then
+            toRow = -1
+        ElseIf dgv(0, dgv.RowCount - 1).Value Is DBNull.Value Or dgv(0, dgv.RowCount - 1).Value = "" Then
             'Es wird nicht die letzte Zeile ueberprueft
             toRow = dgv.RowCount - 2
         Else
@@ -734,6 +736,10 @@ Public Class database
                 'Kopierfunktion
                 Start.steckplatz(ctr) = dgv(0, ctr).Value
                 Start.article(ctr) = dgv(1, ctr).Value
+                Start.status(ctr) = dgv(2, ctr).Value
+                Start.uhrzeit(ctr) = dgv(3, ctr).Value
+                Start.dat1(ctr) = dgv(4, ctr).Value
+                Start.dat2(ctr) = dgv(5, ctr).Value
                 If dgv(6, ctr).Value Is DBNull.Value Then
                     dgv(6, ctr).Value = " "
                 End If
@@ -1026,8 +1032,8 @@ Public Class database
 
     ''' <summary>
     ''' Returns 1 when the reader record at r_index should replace row index, and -1 when the PC row
-    ''' is newer. It never returns 0. The date fields are compared first, in the order day, month,
-    ''' year, and the first field that differs decides. Only if all three match are the time fields
+    ''' is newer. It never returns 0. The date fields are compared first, in the order year, month,
+    ''' day, and the first field that differs decides. Only if all three match are the time fields
     ''' compared, in the order hour, minute, second. Both dat1 and uhrzeit strings must be at least
     ''' 8 characters, or Substring throws.
     ''' </summary>
@@ -1043,14 +1049,14 @@ Public Class database
         year_DB = Val(Start.dat1(index).Substring(0, 2))
         year_r_DB = Val(Start.r_dat1(r_index).Substring(0, 2))
 
-        If day_r_DB > day_DB Then Return 1
-        If day_r_DB < day_DB Then Return -1
+        If year_r_DB > year_DB Then Return 1
+        If year_r_DB < year_DB Then Return -1
 
         If month_r_DB > month_DB Then Return 1
         If month_r_DB < month_DB Then Return -1
 
-        If year_r_DB > year_DB Then Return 1
-        If year_r_DB < year_DB Then Return -1
+        If day_r_DB > day_DB Then Return 1
+        If day_r_DB < day_DB Then Return -1
 
         sec_DB = Val(Start.uhrzeit(index).Substring(6, 2))
         sec_r_DB = Val(Start.r_uhrzeit(r_index).Substring(6, 2))

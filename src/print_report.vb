@@ -169,6 +169,8 @@ Public Class print_report
     y_content += 3 * line_height
     ' The footer sits on the bottom margin, whatever the number of rows.
     e.Graphics.DrawString(languages.report_labels(languages.selected_language, 3) & report_page & " / " & pages, f, Brushes.Black, x_content, e.MarginBounds.Bottom)
+    f_head.Dispose()
+    f.Dispose()
 
   End Sub
 

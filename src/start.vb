@@ -146,19 +146,24 @@ Public Class Start
     Private Sub BedienungsanleitungToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BedienungsanleitungToolStripMenuItem.Click
         Dim FileInfo As New System.IO.FileInfo(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_fr.pdf")
 
-        If (selected_language = german) Then
-            Process.Start(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_de.pdf")
-        ElseIf selected_language = french Then
-            ' Only the French manual is checked for existence; if it is absent, the English one
-            ' opens.
-            If FileInfo.Exists Then
-                Process.Start(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_fr.pdf")
+        ' A manual that cannot be opened is reported.
+        Try
+            If (selected_language = german) Then
+                Process.Start(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_de.pdf")
+            ElseIf selected_language = french Then
+                ' Only the French manual is checked for existence; if it is absent, the English one
+                ' opens.
+                If FileInfo.Exists Then
+                    Process.Start(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_fr.pdf")
+                Else
+                    Process.Start(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_en.pdf")
+                End If
             Else
                 Process.Start(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_en.pdf")
             End If
-        Else
-            Process.Start(HomeDir & "\ELRETRA_LC_M3_V1.1_manual_en.pdf")
-        End If
+        Catch ex As System.ComponentModel.Win32Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
     Private Sub FranzToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FranzToolStripMenuItem.Click

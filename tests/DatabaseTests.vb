@@ -72,7 +72,26 @@ Public Class DatabaseTests
         dgv.Rows(0).Selected = True
         dgv.GetType().GetMethod("ProcessDeleteKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {Keys.Delete})
         Forms.database.lock_B.PerformClick()
-        Assert.Equal({"1", "P01.002", "999999"}, {CStr(s.Rows), s.steckplatz(0), s.article(0)})
+        Assert.Equal({"1", "P01.002", "999999", "*ungetestet", "00:00:00", "01.01.01"}, {CStr(s.Rows), s.steckplatz(0), s.article(0), s.status(0), s.uhrzeit(0), s.dat1(0)})
+    End Sub
+
+    <Fact>
+    Public Sub LockOfAnEmptyDatabaseKeepsItLocked()
+        LoadBackup()
+        Forms.Start.AnsichtToolStripMenuItem.PerformClick()
+        Forms.database.lock_B.PerformClick()
+        Assert.Equal({"0", database_labels(german, 10)}, {CStr(Forms.Start.Rows), Forms.database.lock_L.Text})
+    End Sub
+
+    <Fact>
+    Public Sub LoadReadsAFileThatAnotherProgramHasOpenForReading()
+        Dim path = IO.Path.GetTempFileName()
+        File.WriteAllText(path, "Station 4   ;;;;;;" & vbCrLf & Rows(0) & vbCrLf & Chr(26))
+        Using File.Open(path, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Answer(FileName(path))
+            Forms.Start.vonPCLadenToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal("P01.001", Forms.Start.steckplatz(Forms.Start.Rows - 1))
     End Sub
 
     <Fact>

@@ -95,10 +95,10 @@ Public Class SerialTests
     <Fact>
     Public Sub ReceiveTakesTheNewerReaderRows()
         Answer()
-        Receive(ReaderFile("Station 4   ", "000;P01.001;111111;12:00:00;24.06.12;20.06.12;1", "001;P01.002;222222;13:00:00;24.06.12;24.06.12;2",
-                           "002;P01.003;999999;10:00:00;24.01.12;24.01.12;1", "003;P01.004;555555;14:00:00;24.06.12;24.06.12;0"))
+        Receive(ReaderFile("Station 4   ", "000;P01.001;111111;12:00:00;24.06.01;20.06.12;1", "001;P01.002;222222;13:00:00;24.06.12;24.06.12;2",
+                           "002;P01.003;999999;10:00:00;23.12.20;24.01.12;1", "003;P01.004;555555;14:00:00;24.06.12;24.06.12;0"))
         Assert.Empty(Messages)
-        Assert.Equal({"P01.001;111111;12:00:00;24.06.12;20.06.12;ok;True", "P01.002;222222;13:00:00;24.06.12;24.06.12;austauschen;True",
+        Assert.Equal({"P01.001;111111;12:00:00;24.06.01;20.06.12;ok;True", "P01.002;222222;13:00:00;24.06.12;24.06.12;austauschen;True",
                       "P01.003;333333;10:00:00;24.12.12;24.12.12;*ok;False", "P01.004;555555;14:00:00;24.06.12;24.06.12;ungetestet;True"},
                      Enumerable.Range(0, 4).Select(AddressOf Table))
         Assert.Equal("db1.csv", Forms.receive_data.filename_show_L.Text)
@@ -157,22 +157,40 @@ Public Class SerialTests
     Public Sub SendBlockFramesNumberComplementDataAndCrcHighByteFirst()
         ChooseLinkedPort()
         port_open()
-        Dim payload = New String("x"c, 128) & String.Concat(Enumerable.Range(0, 128).Select(Function(i) ChrW(65 + i Mod 26)))
+        Dim payload = String.Concat(Enumerable.Range(0, 256 * 128).Select(Function(i) ChrW(65 + i Mod 26)))
         zsp = payload.Select(Function(c) CStr(c)).ToArray()
-        crc_s = {0, &H1234}
+        crc_s = Enumerable.Repeat(&H1234L, 256).ToArray()
         Using other As New IO.Ports.SerialPort("/tmp/elretra_reader", 4800) With {.ReadTimeout = 5000}
             other.Open()
-            send_block(1)
-            Dim frame(132) As Byte
-            Dim have = 0
-            Do While have < 133
-                have += other.Read(frame, have, 133 - have)
-            Loop
-            Assert.Equal({1, 2, 253}, frame.Take(3).Select(Function(b) CInt(b)))
-            Assert.Equal(payload.Substring(128), Text.Encoding.ASCII.GetString(frame, 3, 128))
-            Assert.Equal({&H12, &H34}, frame.Skip(131).Select(Function(b) CInt(b)))
+            ' Block 256 goes out as number 0.
+            For Each index In {1, 255}
+                send_block(index)
+                Dim frame(132) As Byte
+                Dim have = 0
+                Do While have < 133
+                    have += other.Read(frame, have, 133 - have)
+                Loop
+                Assert.Equal({1, (index + 1) Mod 256, 255 - (index + 1) Mod 256}, frame.Take(3).Select(Function(b) CInt(b)))
+                Assert.Equal(payload.Substring(index * 128, 128), Text.Encoding.ASCII.GetString(frame, 3, 128))
+                Assert.Equal({&H12, &H34}, frame.Skip(131).Select(Function(b) CInt(b)))
+            Next
         End Using
         port_close()
+    End Sub
+
+    <Fact>
+    Public Sub ClosingBlockWaitEndsWhenTheReaderSendsNone()
+        ChooseLinkedPort()
+        port_open()
+        Dim watch = Stopwatch.StartNew()
+        Using late As New CancellationTokenSource()
+            ' Frees the wait after 30 s should it not end by itself.
+            Task.Delay(30000, late.Token).ContinueWith(Sub(t) File.WriteAllBytes("/tmp/elretra_reader", New Byte(132) {}), TaskContinuationOptions.OnlyOnRanToCompletion)
+            read_ymodem_empty_block()
+            late.Cancel()
+        End Using
+        port_close()
+        Assert.InRange(watch.Elapsed.TotalSeconds, 0, 20)
     End Sub
 
     <Fact>

@@ -44,4 +44,11 @@ Public Class StartTests
         about.contact_B.PerformClick()
         Assert.Contains("Postfach 4711" & vbCr & "Musterstr. 1" & vbCr & "12345 Musterstadt", Assert.Single(Messages))
     End Sub
+
+    <Fact>
+    Public Sub ManualThatCannotBeOpenedIsReported()
+        Answer()
+        Forms.Start.BedienungsanleitungToolStripMenuItem.PerformClick()
+        Assert.Single(Messages)
+    End Sub
 End Class
