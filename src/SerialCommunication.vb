@@ -115,7 +115,7 @@ Module SerialCommunication
 
 
     Sub empty_Com_port()
-        Dim cnt, c_z As Integer
+        Dim cnt As Integer
         ' The 2 s wait lets late bytes arrive before they are discarded.
         zeitschleife_2s()
         byte_da = Start.SerialPort.BytesToRead
@@ -158,8 +158,7 @@ Module SerialCommunication
     End Function
 
     Sub read_ymodem_header()
-        Dim value, c_z, ind As Integer
-        Dim string_1 As String
+        Dim value, ind As Integer
         Dim empfangschar As Char
         ReDim str_arr_daten(1)
         byte_da = Start.SerialPort.BytesToRead
@@ -321,9 +320,7 @@ Module SerialCommunication
     Sub crc_ymodem_header()
         Dim ind As Integer
         Dim cnt As Integer
-        Dim high As Double
-        Dim low As Double
-        Dim long_check, value As Long
+        Dim long_check As Long
         crc = 0
         cnt = 133
         ' Covers the 128 data bytes of the 133-byte header block. The CRC follows high byte first.
@@ -343,9 +340,7 @@ Module SerialCommunication
     Sub crc_data()
         Dim ind As Integer
         Dim cnt, anz_blocks, loeschen, start_wert As Integer
-        Dim high As Double
-        Dim low As Double
-        Dim long_check, value As Long
+        Dim long_check As Long
         Dim laenge As Integer
         laenge = str_arr_daten.Length()
         ' The first byte decides the block size: SOH (1) means 128 bytes, anything else means
@@ -445,7 +440,6 @@ Module SerialCommunication
         send_data.sendProgress.PerformStep()
         send_data.sendProgress.Show()
         Dim anz_blocks, pos As Integer
-        Dim check_sum As Long
         Dim ind, cnt, c_z, pruefung, modulo, block_hilfe As Integer
         Dim data_character As Char
         ' The last array slot is not sent. Example: 300 elements give c_z 299, modulo 43 and 3
@@ -562,7 +556,7 @@ Module SerialCommunication
     End Sub
 
     Sub zeitschleife_05s()
-        Dim pre_ticks, x As Double
+        Dim pre_ticks As Double
         pre_ticks = DateAndTime.Timer
         ' Busy wait on Timer (seconds since midnight, so the difference is taken modulo a day). It
         ' blocks the calling thread for the whole time.
@@ -572,7 +566,7 @@ Module SerialCommunication
     End Sub
 
     Sub zeitschleife_2s()
-        Dim pre_ticks, x As Double
+        Dim pre_ticks As Double
         pre_ticks = DateAndTime.Timer
         While (DateAndTime.Timer - pre_ticks + 86400) Mod 86400 < 2
 
@@ -580,7 +574,7 @@ Module SerialCommunication
     End Sub
 
     Sub zeitschleife_5s()
-        Dim pre_ticks, x As Double
+        Dim pre_ticks As Double
         pre_ticks = DateAndTime.Timer
         While (DateAndTime.Timer - pre_ticks + 86400) Mod 86400 < 5
 

@@ -177,7 +177,6 @@ Public Class database
         Dim status_s As String
         Dim comment_s As String
         Dim len As Integer
-        Dim ctr As Integer
         Dim index As Integer
 
         Start.Rows = 0
@@ -304,7 +303,6 @@ Public Class database
         Dim article_s As String
         Dim status_s As String
         Dim len As Integer
-        Dim ctr As Integer
         Dim index As Integer
 
         len = str_arr_daten.Length
@@ -454,10 +452,8 @@ Public Class database
 
         'Sicherung als Text auf den PC
         Dim s_Row As String
-        Dim Dateiname As String
         Dim index1, index2 As Integer
         Dim fs As FileStream
-        Dim ctr As Integer
 
         If check_lock() = False Then
             Exit Sub
@@ -599,10 +595,8 @@ Public Class database
 
 
         'sperren der Datenbank nach Eingabe neuer Werte
-        Const coulumn_steckplatz As Integer = 0
 
         Dim Msg As DialogResult
-        Dim fromRow As Integer
         Dim toRow As Integer
         Dim ctr As Integer
         Dim ctr2 As Integer
@@ -612,7 +606,6 @@ Public Class database
         Dim correct As Boolean = True
         Dim correct_2 As Boolean = True
         Dim correct_3 As Boolean = True
-        Dim Msg_1 As DialogResult
         Dim Msg_2 As DialogResult
         Dim Msg_3 As DialogResult
 
@@ -767,7 +760,6 @@ Public Class database
     End Sub
     Public Sub DB_senden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles send_B.Click
 
-        Dim ctr2 As Integer
         Dim ctr As Integer
         Dim ctr1 As Integer
         Dim Daten_S As String 'Datei wird in einen String gemuenzt
