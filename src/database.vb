@@ -29,7 +29,7 @@ Public Class database
     Dim DCol As DataColumn
     Dim Eingabe_erfolgreich As Boolean = True
     Public charfeld(30000) As Char
-    Dim unlogged As Boolean
+    Dim unlocked As Boolean
     Public Sub InitDataBase()
 
         'Schriftart der Datenbank
@@ -97,7 +97,7 @@ Public Class database
         'Beschriftungen aendern
         lock_L.Text = database_labels(selected_language, 10)
         lock_L.ForeColor = Color.Red
-        unlogged = False
+        unlocked = False
         db_name_T.Text = pc_datname
         ' InitDataBase writes Start.db_name into db_name_T, replacing pc_datname set just above.
         InitDataBase()
@@ -583,8 +583,8 @@ Public Class database
         dgv.AllowUserToDeleteRows = True
         lock_L.Text = database_labels(selected_language, 9)
         lock_L.ForeColor = Color.Green
-        ' While unlogged is True, every cell change runs a test-mode validation.
-        unlogged = True
+        ' While unlocked is True, every cell change runs a test-mode validation.
+        unlocked = True
     End Sub
 
     Private Sub DB_sperren(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lock_B.Click
@@ -755,7 +755,7 @@ Public Class database
             Eingabe_erfolgreich = True
             lock_L.Text = database_labels(selected_language, 10)
             lock_L.ForeColor = Color.Red
-            unlogged = False
+            unlocked = False
         End If
     End Sub
     Public Sub DB_senden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles send_B.Click
@@ -1099,7 +1099,7 @@ Public Class database
 
         ' A cell change while unlocked validates the whole grid and can show message boxes on each
         ' edit.
-        If unlogged = True Then
+        If unlocked = True Then
             'Eintrag auslösen
             Call lock_DB(Start.testDB)
         End If
