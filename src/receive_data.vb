@@ -1,7 +1,7 @@
 Public Class receive_data
     Public Sub connect_B_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles connect_B.Click
         Dim indexx As Integer
-        Dim names As Integer
+        Dim header_length As Integer
         Dim i As Integer
         Dim i_max As Integer
         Dim error_cnt As Integer
@@ -31,7 +31,7 @@ Public Class receive_data
         headercount_L.Text = ""
 
         i_max = SerialCommunication.str_arr_daten.Length
-        names = SerialCommunication.str_arr_header.Length
+        header_length = SerialCommunication.str_arr_header.Length
 
         ' Buffers from a previous transfer are blanked and replaced so their data cannot mix into
         ' this one.
@@ -40,7 +40,7 @@ Public Class receive_data
         Next
         SerialCommunication.str_arr_daten = New String() {}
 
-        For indexx = 0 To names - 1
+        For indexx = 0 To header_length - 1
             SerialCommunication.str_arr_header(indexx) = " "
         Next indexx
 
