@@ -27,7 +27,7 @@ Module PCLoad
             ' gets Length+1 slots, so the last stays Nothing.
             ReDim pc_str_arr_daten(CInt(monstream.Length))
             For i = 0 To CInt(monstream.Length - 1)
-                pc_str_arr_daten(i) = CStr(Chr(monstream.ReadByte()))
+                pc_str_arr_daten(i) = Chr(monstream.ReadByte())
             Next
             monstream.Close()
             Start.db_read = 1

@@ -533,9 +533,9 @@ Module SerialCommunication
         Dim high, low As Integer
         send_SOH()
         ' Block numbers start at 1 and wrap at 256. The second byte is 255 minus the block number.
-        byte_arr(0) = Val((1 + index) Mod 256)
+        byte_arr(0) = (1 + index) Mod 256
         send_byte(byte_arr)
-        byte_arr(0) = Val(255 - (1 + index) Mod 256)
+        byte_arr(0) = 255 - (1 + index) Mod 256
         send_byte(byte_arr)
         For cnt = 0 To 127
 
